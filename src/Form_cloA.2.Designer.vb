@@ -1,0 +1,55 @@
+Partial Class Form_cloA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Frm_CL As System.Windows.Forms.GroupBox
+    Friend WithEvents Comb_scl As System.Windows.Forms.ComboBox
+    Public WithEvents Lbl_WR2 As System.Windows.Forms.Label
+	Public WithEvents Lbl_WR1 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents CommonDialog1Save As System.Windows.Forms.SaveFileDialog
+	Public WithEvents CommonDialog1Open As System.Windows.Forms.OpenFileDialog
+	Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+	Friend WithEvents Button16 As System.Windows.Forms.Button
+	Friend WithEvents Frm_clo1 As System.Windows.Forms.GroupBox
+	Friend WithEvents Text_cloL As System.Windows.Forms.TextBox
+	Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+	Friend WithEvents Opt_cloR As System.Windows.Forms.RadioButton
+	Friend WithEvents Opt_cloL As System.Windows.Forms.RadioButton
+	Friend WithEvents Opt_pit As System.Windows.Forms.RadioButton
+	Friend WithEvents Text_dvi As System.Windows.Forms.TextBox
+	Friend WithEvents Text_pit As System.Windows.Forms.TextBox
+	Friend WithEvents Opt_dvi As System.Windows.Forms.RadioButton
+	Friend WithEvents Text_WR As System.Windows.Forms.TextBox
+	Friend WithEvents Chk_WL As System.Windows.Forms.CheckBox
+	Friend WithEvents Chk_dWR As System.Windows.Forms.CheckBox
+	Friend WithEvents Chk_dWL As System.Windows.Forms.CheckBox
+	Friend WithEvents Chk_WR As System.Windows.Forms.CheckBox
+	Friend WithEvents Text_WL As System.Windows.Forms.TextBox
+	Friend WithEvents Fra_Suritu As System.Windows.Forms.GroupBox
+	Friend WithEvents Text_dWR2 As System.Windows.Forms.TextBox
+	Friend WithEvents Text_dWL2 As System.Windows.Forms.TextBox
+	Friend WithEvents Text_dWR1 As System.Windows.Forms.TextBox
+	Friend WithEvents Text_dWL1 As System.Windows.Forms.TextBox
+	Friend WithEvents Chk_NO2 As System.Windows.Forms.CheckBox
+	Friend WithEvents Text_NOtxt As System.Windows.Forms.TextBox
+	Friend WithEvents Text_NO As System.Windows.Forms.TextBox
+	Friend WithEvents Text_BL As System.Windows.Forms.TextBox
+End Class
