@@ -57,8 +57,7 @@ Partial Friend Class Form_cloA
             PrintLine(1, "D08;0")
         End If
         PrintLine(1, "D09;" & Text_dWR1.Text)
-        ' The key text is D010, and a reader must match it exactly.
-        PrintLine(1, "D010;" & Text_dWR2.Text)
+        PrintLine(1, "D10;" & Text_dWR2.Text)
         If Opt_Suritu.Checked Then
             PrintLine(1, "D11;Suritu")
         ElseIf Opt_Kousuri.Checked Then
@@ -158,8 +157,7 @@ Partial Friend Class Form_cloA
         If Opt_poly.Checked Then
             PrintLine(1, "G02;poly")
         ElseIf Opt_sply.Checked Then
-            ' The saved value includes the trailing period.
-            PrintLine(1, "G02;sply.")
+            PrintLine(1, "G02;sply")
         End If
         If Opt_CLTr.Checked Then
             PrintLine(1, "G03;CLTr")
