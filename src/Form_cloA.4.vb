@@ -1,6 +1,10 @@
 Partial Class Form_cloA
     Inherits System.Windows.Forms.Form
 
+    Private Sub ContextMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip2.Opening, ContextMenuStrip3.Opening
+        FormSet.MenuGrid = If(sender Is ContextMenuStrip2, DataGridView1, DataGridView2)
+    End Sub
+
     ''' <summary>
     ''' The items on both context menus route to the same FormSet routines, so a change there
     ''' affects every strip.

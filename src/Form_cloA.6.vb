@@ -306,7 +306,7 @@ err20:
 
     Public Sub GridPastKAI(ByVal Grid As DataGridView)
         Dim tmp As String
-        ' Rows are split on CRLF and cells on tab, the layout spreadsheet copies use.
+        ' Rows are split at line ends and cells on tab, the layout spreadsheet copies use.
         tmp = Clipboard.GetDataObject().GetData(DataFormats.UnicodeText)
         With Grid
             Dim rowMax As Integer = .RowCount
@@ -314,9 +314,11 @@ err20:
             ' The paste starts at the current cell, so there must be a current cell.
             Dim offsetR As Integer = .CurrentCell.RowIndex
             Dim offsetC As Integer = .CurrentCell.ColumnIndex
-            Dim oneRow() As String = Split(tmp, vbCrLf)
-            ' Every CRLF piece is counted, so text that ends with a line break counts one more
-            ' row.
+            ' A row ends at CRLF, or at LF alone as in Mono's copy of a grid. A spreadsheet's copied
+            ' text ends with one, which ends the last row and adds none.
+            tmp = Replace(tmp, vbCrLf, vbLf)
+            If tmp.EndsWith(vbLf) Then tmp = tmp.Remove(tmp.Length - 1)
+            Dim oneRow() As String = Split(tmp, vbLf)
             Dim cntRow As Integer = oneRow.Length
             '行数チェック
             If rowMax < offsetR + cntRow Then
@@ -462,11 +464,11 @@ err20:
                 Exit Sub
             End If
             ' This assumes the selected rows form one block that ends at the current row. Each
-            ' pass inserts a row at i using row 0 as the template. For example, with the current
-            ' row 5 and 3 rows selected, new rows go in at 3, 4 and 5, and the old rows 3 to 5
-            ' move down to 6 to 8.
+            ' pass inserts a blank row at i (Mono's InsertCopy would put the copied row object into
+            ' the first cell). For example, with the current row 5 and 3 rows selected, new rows go
+            ' in at 3, 4 and 5, and the old rows 3 to 5 move down to 6 to 8.
             For i = colIndex - selRows + 1 To colIndex
-                .Rows.InsertCopy(0, i)
+                .Rows.Insert(i, 1)
             Next
         End With
     End Sub
