@@ -31,8 +31,8 @@ Module clo_main
     Public kakuα As Double
 
     ''' <summary>
-    ''' Each msg field holds the MsgBox result (OK = 1) after a warning. msg3 to msg6 are set back
-    ''' to 0 when their check passes. Msg1 and msg2 are written only when a warning shows.
+    ''' Each msg field holds the MsgBox result (OK = 1) after a warning, and is set back to 0 when
+    ''' its check passes.
     ''' </summary>
     Public msg2 As Integer
     Public Msg1 As Integer
@@ -121,6 +121,7 @@ Module clo_main
 
         ' R1 = 0 skips the warning, so only a non-zero start radius that is not larger than R2
         ' triggers it.
+        Msg1 = 0
         If R1 <> 0 And R1 <= R2 Then
             Beep()
             Msg1 = MsgBox("卵型で始点半径R1が終点半径R2より小さすぎます", MsgBoxStyle.Question, "曲線半径確認")
@@ -133,6 +134,7 @@ Module clo_main
         R1 = Val(Form_cloA.Text_cloR1.Text)
         R2 = Val(Form_cloA.Text_cloR2.Text)
         ' A blank box gives Val = 0, so it raises the warning too.
+        msg2 = 0
         If a <= 0 Then
             Beep()
             msg2 = MsgBox("パラメータAが入力されていません", MsgBoxStyle.Question, "パラメータ確認")
@@ -396,21 +398,17 @@ Module clo_main
             Count = 0
 
 
-            ' Division points are made only when Opt_CLTr is checked; otherwise MaxPit is 0 before
-            ' NO_L runs.
-            If Form_cloA.Opt_CLTr.Checked = True Then
-                ' CInt rounds a fractional dvi to the nearest integer, with halves going to even,
-                ' while linedvi uses dvi unrounded. Example: L = 90, dvi = 4.5 gives linedvi = 20
-                ' and CInt = 4, so the points are 20, 40, 60, 80. With L = 70, dvi = 4 the points
-                ' are 17.5, 35, 52.5; the fourth equals L and fails the strict test.
-                For i As Integer = 1 To CInt(dvi)
-                    linepit = linedvi * i
-                    If L > linepit Then
-                        Pit_List(Count) = linepit
-                        Count = Count + 1
-                    End If
-                Next i
-            End If
+            ' CInt rounds a fractional dvi to the nearest integer, with halves going to even,
+            ' while linedvi uses dvi unrounded. Example: L = 90, dvi = 4.5 gives linedvi = 20
+            ' and CInt = 4, so the points are 20, 40, 60, 80. With L = 70, dvi = 4 the points
+            ' are 17.5, 35, 52.5; the fourth equals L and fails the strict test.
+            For i As Integer = 1 To CInt(dvi)
+                linepit = linedvi * i
+                If L > linepit Then
+                    Pit_List(Count) = linepit
+                    Count = Count + 1
+                End If
+            Next i
 
             MaxPit = Count
         Else
