@@ -19,11 +19,11 @@ Public Class clo_calc
     End Function
 
     Public Function Xn(ByVal L As Double, ByVal A As Double) As Double
-        Return SeriesX(L, τrg(L, A))
+        Return Series(L, τrg(L, A), 0)
     End Function
 
     Public Function Yn(ByVal L As Double, ByVal A As Double) As Double
-        Return SeriesY(L, τrg(L, A))
+        Return Series(L, τrg(L, A), 1)
     End Function
 
     Public Function τrg(ByVal L As Double, ByVal A As Double) As Double
@@ -34,11 +34,11 @@ Public Class clo_calc
     ''' The same point as Xn, given by its length and its radius there.
     ''' </summary>
     Public Function Xo(ByVal L As Double, ByVal R As Double) As Double
-        Return SeriesX(L, L / (2 * R))
+        Return Series(L, L / (2 * R), 0)
     End Function
 
     Public Function Yo(ByVal L As Double, ByVal R As Double) As Double
-        Return SeriesY(L, L / (2 * R))
+        Return Series(L, L / (2 * R), 1)
     End Function
 
     ''' <summary>
@@ -86,34 +86,18 @@ Public Class clo_calc
     End Function
 
     ''' <summary>
-    ''' X = ℓ·Σ (-1)ⁿ τ²ⁿ / ((4n+1)(2n)!), summed until a term no longer changes the sum.
+    ''' ℓ·Σ (-1)ⁿ τ²ⁿ⁺ᵏ / ((4n+2k+1)(2n+k)!), n = 0, 1, 2 … until a term no longer changes the sum:
+    ''' X with k = 0, Y with k = 1.
     ''' </summary>
-    Private Function SeriesX(ByVal ℓ As Double, ByVal τ As Double) As Double
-        Dim power As Double = 1   '(-1)ⁿ τ²ⁿ / (2n)!
+    Private Function Series(ByVal ℓ As Double, ByVal τ As Double, ByVal k As Integer) As Double
+        Dim power As Double = τ ^ k   '(-1)ⁿ τ²ⁿ⁺ᵏ / (2n+k)!
         Dim sum As Double = 0
         Dim n As Integer = 0
         Do
-            Dim term As Double = power / (4 * n + 1)
-            If sum + term = sum And n > 0 Then Exit Do
+            Dim term As Double = power / (4 * n + 2 * k + 1)
+            If sum + term = sum Then Exit Do
             sum += term
-            power = -power * τ * τ / ((2 * n + 1) * (2 * n + 2))
-            n += 1
-        Loop
-        Return ℓ * sum
-    End Function
-
-    ''' <summary>
-    ''' Y = ℓ·Σ (-1)ⁿ τ²ⁿ⁺¹ / ((4n+3)(2n+1)!), summed until a term no longer changes the sum.
-    ''' </summary>
-    Private Function SeriesY(ByVal ℓ As Double, ByVal τ As Double) As Double
-        Dim power As Double = τ   '(-1)ⁿ τ²ⁿ⁺¹ / (2n+1)!
-        Dim sum As Double = 0
-        Dim n As Integer = 0
-        Do
-            Dim term As Double = power / (4 * n + 3)
-            If sum + term = sum And n > 0 Then Exit Do
-            sum += term
-            power = -power * τ * τ / ((2 * n + 2) * (2 * n + 3))
+            power = -power * τ * τ / ((2 * n + k + 1) * (2 * n + k + 2))
             n += 1
         Loop
         Return ℓ * sum
