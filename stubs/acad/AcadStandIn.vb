@@ -118,8 +118,12 @@ Module AcadStandIn
                 If IO.File.Exists(path) Then Return IO.File.ReadAllText(path, System.Text.Encoding.Default)
                 Console.WriteLine("スクリプト ファイルが見つかりません: " & path)
             Case Else   'LASTPOINT: Enter keeps the point
-                If ParsePoint(text, x, y, z) Then LastPoint = Point(x, y, z)
-                If text = "" Or ParsePoint(text, x, y, z) Then Prompt = Idle
+                If ParsePoint(text, x, y, z) Then
+                    LastPoint = Point(x, y, z)
+                    Prompt = Idle
+                ElseIf text = "" Then
+                    Prompt = Idle
+                End If
         End Select
         Return ""
     End Function
