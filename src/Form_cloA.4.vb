@@ -3,6 +3,59 @@ Partial Class Form_cloA
 
     Private Sub ContextMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip2.Opening, ContextMenuStrip3.Opening
         FormSet.MenuGrid = If(sender Is ContextMenuStrip2, DataGridView1, DataGridView2)
+        ' Mono opens the grid's menu on a cell being edited too (Windows opens the edit box's own),
+        ' and a copy then has no text for GridCpy to put on the clipboard: the edit is ended first.
+        FormSet.MenuGrid.EndEdit()
+        ' Puts back the current cell and the selection that Mono's right click moved (see
+        ' Grid_MouseDown).
+        If MenuCells IsNot Nothing Then
+            FormSet.MenuGrid.CurrentCell = MenuCell
+            For Each row As DataGridViewRow In MenuRows
+                row.Selected = True
+            Next
+            For Each cell As DataGridViewCell In MenuCells
+                cell.Selected = True
+            Next
+            MenuCells = Nothing
+        End If
+    End Sub
+
+    ' The current cell, the selected rows and the selected cells as they were before a right click
+    ' on a grid.
+    Private MenuCell As DataGridViewCell
+    Private MenuRows() As DataGridViewRow
+    Private MenuCells() As DataGridViewCell
+
+    ''' <summary>
+    ''' Mono moves the selection and the current cell to the cell under a right click before the menu
+    ''' opens, where Windows leaves both alone. Its MouseDown event comes before that move, so both
+    ''' are kept here and put back in ContextMenuStrip_Opening.
+    ''' </summary>
+    Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseDown, DataGridView2.MouseDown
+        If e.Button <> MouseButtons.Right Then Exit Sub
+        Dim grid As DataGridView = sender
+        MenuCell = grid.CurrentCell
+        ReDim MenuRows(grid.SelectedRows.Count - 1)
+        grid.SelectedRows.CopyTo(MenuRows, 0)
+        ReDim MenuCells(grid.SelectedCells.Count - 1)
+        grid.SelectedCells.CopyTo(MenuCells, 0)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a row header makes that row's first cell current on Windows, but not under Mono,
+    ''' which raises no RowHeaderMouseClick either. GridInsrt and GridGyoDel count from the current
+    ''' row, so it is made current here and the rows that were selected are selected again.
+    ''' </summary>
+    Private Sub Grid_MouseUp(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseUp, DataGridView2.MouseUp
+        Dim grid As DataGridView = sender
+        Dim hit As DataGridView.HitTestInfo = grid.HitTest(e.X, e.Y)
+        If e.Button <> MouseButtons.Left OrElse hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        Dim rows(grid.SelectedRows.Count - 1) As DataGridViewRow
+        grid.SelectedRows.CopyTo(rows, 0)
+        grid.CurrentCell = grid(0, hit.RowIndex)
+        For Each row As DataGridViewRow In rows
+            row.Selected = True
+        Next
     End Sub
 
     ''' <summary>

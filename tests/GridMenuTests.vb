@@ -10,6 +10,8 @@ Public Class GridMenuTests
             .Rows(0).SetValues("1.000", "a")
             .Rows(1).SetValues("2.000", "b")
             SelectBlock(Form.DataGridView1, 0, 0, 1, 1)
+            ' A right click inside the block leaves it selected.
+            Click(Form.DataGridView1, MouseButtons.Right, .GetCellDisplayRectangle(1, 0, False))
             Assert.Empty(Choose(Form.ContextMenuStrip2, Form.コピーStrip_2))
             .CurrentCell = .Item(0, 5)
             Assert.Empty(Choose(Form.ContextMenuStrip2, Form.貼り付けStrip_2))
@@ -75,6 +77,30 @@ Public Class GridMenuTests
             Assert.Equal({Nothing, "2.000"}, {.Item(0, 0).Value, .Item(0, 1).Value})
             Assert.Equal(20, .RowCount)
         End With
+    End Sub
+
+    <Fact>
+    Public Sub A_row_header_click_makes_that_row_the_one_inserted_above()
+        With Form.DataGridView1
+            .Rows(2).SetValues("3.000", "c")
+            Click(Form.DataGridView1, MouseButtons.Left, .GetCellDisplayRectangle(0, 6, False))
+            Dim header As Drawing.Rectangle = .GetRowDisplayRectangle(2, False)
+            header.Width = .RowHeadersWidth
+            Click(Form.DataGridView1, MouseButtons.Left, header)
+            Assert.Empty(Choose(Form.ContextMenuStrip2, Form.行を挿入Strip_2))
+            Assert.Equal({Nothing, "3.000"}, {.Item(0, 2).Value, .Item(0, 3).Value})
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Presses and releases the button in the middle of the rectangle, through the grid's own mouse
+    ''' handling, as a click does.
+    ''' </summary>
+    Private Shared Sub Click(ByVal grid As DataGridView, ByVal button As MouseButtons, ByVal place As Drawing.Rectangle)
+        Dim e As New MouseEventArgs(button, 1, place.X + place.Width \ 2, place.Y + place.Height \ 2, 0)
+        For Each handler As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
+        Next
     End Sub
 
     ''' <summary>
