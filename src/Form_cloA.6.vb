@@ -216,7 +216,9 @@ Partial Friend Class Form_cloA
                 ' Values past the fourth are ignored.
                 Dim sprit2(3) As String
                 sprit2 = Split(t_sprit, ",")
-                DataGridView2.Rows.Add(sprit2(0), sprit2(1), sprit2(2), sprit2(3))
+                ' The check-box columns get Booleans: Mono paints a check box ticked only for a
+                ' Boolean, not for the text "True".
+                DataGridView2.Rows.Add(CBool(sprit2(0)), sprit2(1), CBool(sprit2(2)), sprit2(3))
                 ' row counts the F01 lines but is not read after the loop.
                 row = row + 1
             End If

@@ -28,8 +28,8 @@ Public Class SettingsTests
         Assert.Equal(values, Texts(form).Select(Function(box) box.Text))
         Assert.All(Checks(form), Sub(box) Assert.True(box.Checked, box.Name))
         Assert.All(Options(form), Sub(choice) Assert.True(choice.Checked, choice.Name))
-        Assert.Equal({"True", "3.000", "False", "", "False", "", "True", "2.500"},
-                     {0, 1}.SelectMany(Function(row) {0, 1, 2, 3}.Select(Function(col) CStr(form.DataGridView2(col, row).Value))))
+        Assert.Equal(New Object() {True, "3.000", False, "", False, "", True, "2.500"},
+                     {0, 1}.SelectMany(Function(row) {0, 1, 2, 3}.Select(Function(col) form.DataGridView2(col, row).Value)))
         Assert.Equal({"10.000", "No.1", "20.000", "測点２"},
                      {0, 1}.SelectMany(Function(row) {0, 1}.Select(Function(col) CStr(form.DataGridView1(col, row).Value))))
         IO.File.Delete(path)
