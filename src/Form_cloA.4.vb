@@ -3,9 +3,17 @@ Partial Class Form_cloA
 
     Private Sub ContextMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip2.Opening, ContextMenuStrip3.Opening
         FormSet.MenuGrid = If(sender Is ContextMenuStrip2, DataGridView1, DataGridView2)
+        ' Mono's right click also flips a check box, as a left click does, and ends any earlier edit
+        ' first: under Mono a check box whose edited value differs from its value here was flipped by
+        ' this click, so it is flipped back once the edit has ended (CancelEdit would leave the edit
+        ' colour on). On Windows a box ticked by a left click stays unsaved till its edit ends, so the
+        ' test is made under Mono only.
+        Dim box As DataGridViewCell = FormSet.MenuGrid.CurrentCell
+        Dim flipped As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing AndAlso TypeOf box Is DataGridViewCheckBoxCell AndAlso CBool(box.EditedFormattedValue) <> CBool(box.Value)
         ' Mono opens the grid's menu on a cell being edited too (Windows opens the edit box's own),
         ' and a copy then has no text for GridCpy to put on the clipboard: the edit is ended first.
         FormSet.MenuGrid.EndEdit()
+        If flipped Then box.Value = Not CBool(box.Value)
         ' Puts back the current cell and the selection that Mono's right click moved (see
         ' Grid_MouseDown).
         If MenuCells IsNot Nothing Then

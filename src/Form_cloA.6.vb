@@ -296,7 +296,16 @@ err20:
     Public Sub GridCpy(ByVal Grid As DataGridView)
         'クリップボードへコピー
         Grid.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+        ' Mono copies a check box holding a Boolean or Nothing as empty text, where Windows copies
+        ' "True" or "False", which GridPastKAI accepts: for the copy only, each holds that text.
+        For Each cell As DataGridViewCell In Grid.SelectedCells
+            If TypeOf cell Is DataGridViewCheckBoxCell Then cell.Value = CStr(CBool(cell.Value))
+        Next
         Clipboard.SetDataObject(Grid.GetClipboardContent)
+        ' ... and then gets its Boolean back, as Mono ticks a box only for a Boolean.
+        For Each cell As DataGridViewCell In Grid.SelectedCells
+            If TypeOf cell Is DataGridViewCheckBoxCell Then cell.Value = CBool(cell.Value)
+        Next
         'フォーマット解除
         Dim dt As Object
         ' Puts the plain text back on its own, so a later paste gets only the text and none of the
@@ -376,7 +385,9 @@ err20:
                                     Exit Sub
                                 End If
                             Case Else
-                                .Item(offsetC + j, offsetR + i).Value = twoRow(j)
+                                ' A check box's pasted "True" or "False" is stored as a Boolean, as
+                                ' Mono ticks a box only for a Boolean, not for the text.
+                                .Item(offsetC + j, offsetR + i).Value = If(TypeOf Grid(offsetC + j, offsetR + i) Is DataGridViewCheckBoxCell, CObj(CBool(twoRow(j))), twoRow(j))
                         End Select
 
                     End If

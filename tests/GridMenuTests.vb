@@ -17,15 +17,16 @@ Public Class GridMenuTests
             Assert.Empty(Choose(Form.ContextMenuStrip2, Form.貼り付けStrip_2))
             Assert.Equal({"1.000", "a", "2.000", "b"}, {.Item(0, 5).Value, .Item(1, 5).Value, .Item(0, 6).Value, .Item(1, 6).Value})
         End With
-        ' The left widths become the right widths.
+        ' The left boxes and widths become the right ones; a right click on a box leaves its tick.
         With Form.DataGridView2
             .Rows(0).SetValues(True, "3.000", False, "")
-            .Rows(1).SetValues(True, "3.500", False, "")
-            SelectBlock(Form.DataGridView2, 1, 0, 1, 1)
+            .Rows(1).SetValues(False, "3.500", False, "")
+            SelectBlock(Form.DataGridView2, 0, 0, 1, 1)
+            Click(Form.DataGridView2, MouseButtons.Right, .GetCellDisplayRectangle(0, 0, False))
             Assert.Empty(Choose(Form.ContextMenuStrip3, Form.コピーStrip_3))
-            .CurrentCell = .Item(3, 0)
+            .CurrentCell = .Item(2, 0)
             Assert.Empty(Choose(Form.ContextMenuStrip3, Form.貼り付けStrip_3))
-            Assert.Equal({"3.000", "3.500"}, {.Item(3, 0).Value, .Item(3, 1).Value})
+            Assert.Equal({True, True, "3.000", False, "3.500"}, {.Item(0, 0).Value, .Item(2, 0).Value, .Item(3, 0).Value, .Item(2, 1).Value, .Item(3, 1).Value})
         End With
     End Sub
 
@@ -93,12 +94,12 @@ Public Class GridMenuTests
     End Sub
 
     ''' <summary>
-    ''' Presses and releases the button in the middle of the rectangle, through the grid's own mouse
-    ''' handling, as a click does.
+    ''' Presses, clicks and releases the button in the middle of the rectangle, through the grid's own
+    ''' mouse handling, as a click does.
     ''' </summary>
     Private Shared Sub Click(ByVal grid As DataGridView, ByVal button As MouseButtons, ByVal place As Drawing.Rectangle)
         Dim e As New MouseEventArgs(button, 1, place.X + place.Width \ 2, place.Y + place.Height \ 2, 0)
-        For Each handler As String In {"OnMouseDown", "OnMouseUp"}
+        For Each handler As String In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
             GetType(DataGridView).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
         Next
     End Sub
