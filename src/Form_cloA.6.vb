@@ -311,7 +311,9 @@ err20:
         ' Puts the plain text back on its own, so a later paste gets only the text and none of the
         ' other formats the grid placed on the clipboard.
         dt = Clipboard.GetData(DataFormats.Text)
-        Clipboard.SetDataObject(dt)
+        ' Mono's clipboard holds no empty text, so an empty cell's copy reads back as Nothing, which
+        ' SetDataObject refuses; it is put back as the empty text it was.
+        Clipboard.SetDataObject(If(dt, String.Empty))
 
     End Sub
 
@@ -326,9 +328,10 @@ err20:
             Dim offsetR As Integer = .CurrentCell.RowIndex
             Dim offsetC As Integer = .CurrentCell.ColumnIndex
             ' A row ends at CRLF, or at LF alone as in Mono's copy of a grid. A spreadsheet's copied
-            ' text ends with one, which ends the last row and adds none.
+            ' text ends with one, which ends the last row and adds none. An empty text (Nothing from
+            ' Replace, or from Mono's clipboard) stays one empty cell.
             tmp = Replace(tmp, vbCrLf, vbLf)
-            If tmp.EndsWith(vbLf) Then tmp = tmp.Remove(tmp.Length - 1)
+            If VB.Right(tmp, 1) = vbLf Then tmp = tmp.Remove(tmp.Length - 1)
             Dim oneRow() As String = Split(tmp, vbLf)
             Dim cntRow As Integer = oneRow.Length
             '行数チェック

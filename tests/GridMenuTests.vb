@@ -27,6 +27,11 @@ Public Class GridMenuTests
             .CurrentCell = .Item(2, 0)
             Assert.Empty(Choose(Form.ContextMenuStrip3, Form.貼り付けStrip_3))
             Assert.Equal({True, True, "3.000", False, "3.500"}, {.Item(0, 0).Value, .Item(2, 0).Value, .Item(3, 0).Value, .Item(2, 1).Value, .Item(3, 1).Value})
+            ' An empty width copies, and pasted it meets the width rule.
+            SelectBlock(Form.DataGridView2, 1, 2, 1, 2)
+            Assert.Empty(Choose(Form.ContextMenuStrip3, Form.コピーStrip_3))
+            .CurrentCell = .Item(3, 0)
+            Assert.Equal({"MKcloArc1"}, Choose(Form.ContextMenuStrip3, Form.貼り付けStrip_3))
         End With
     End Sub
 
