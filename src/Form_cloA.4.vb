@@ -150,10 +150,10 @@ Partial Class Form_cloA
 
     Private Sub Text_cloA_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_cloA.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        ' Only digits (codes 48 to 57) and the period (46) get through. Every other key, control
-        ' keys included, becomes Chr(0) and is marked handled, so the box never sees it. More than
-        ' one period can still be typed.
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        ' Only digits (codes 48 to 57), the period (46) and Backspace (8) get through. Every other
+        ' key, other control keys included, becomes Chr(0) and is marked handled, so the box never
+        ' sees it. More than one period can still be typed.
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -163,7 +163,7 @@ Partial Class Form_cloA
 
     Private Sub Text_cloR1_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_cloR1.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -173,7 +173,7 @@ Partial Class Form_cloA
 
     Private Sub Text_cloR2_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_cloR2.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -183,7 +183,7 @@ Partial Class Form_cloA
 
     Private Sub Text_pit_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_pit.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -195,7 +195,7 @@ Partial Class Form_cloA
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
         ' This is the same filter without the period, so the division count can only hold a whole
         ' number.
-        If KeyAscii < 48 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -375,7 +375,7 @@ Partial Class Form_cloA
 
     Private Sub Text_WL_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_WL.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -385,7 +385,7 @@ Partial Class Form_cloA
 
     Private Sub Text_WR_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_WR.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -395,7 +395,7 @@ Partial Class Form_cloA
 
     Private Sub Text_dWL1_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_dWL1.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -405,7 +405,7 @@ Partial Class Form_cloA
 
     Private Sub Text_dWL2_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_dWL2.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -415,7 +415,7 @@ Partial Class Form_cloA
 
     Private Sub Text_dWR1_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_dWR1.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -425,7 +425,7 @@ Partial Class Form_cloA
 
     Private Sub Text_dWR2_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_dWR2.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -488,7 +488,7 @@ Partial Class Form_cloA
 
     Private Sub Text_BL_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_BL.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -502,7 +502,7 @@ Partial Class Form_cloA
 
     Private Sub Text_NO_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_NO.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -517,7 +517,7 @@ Partial Class Form_cloA
 
     Private Sub Text_NOtxt_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text_NOtxt.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -573,7 +573,7 @@ Partial Class Form_cloA
 
     Private Sub Comb_scl_KeyPress(eventSender As System.Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Comb_scl.KeyPress
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
-        If KeyAscii < 48 And KeyAscii <> 46 Then KeyAscii = 0
+        If KeyAscii < 48 And KeyAscii <> 46 And KeyAscii <> 8 Then KeyAscii = 0
         If KeyAscii > 57 Then KeyAscii = 0
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
