@@ -173,5 +173,7 @@ L0:
         ' MsgBoxStyle.Question shows only an OK button, so MsgBox returns MsgBoxResult.Ok, which
         ' is 1. Any failure therefore leaves setErr1 at 1.
         setErr1 = MsgBox("予期せぬエラーが発生しました、データ保存を中断します。" & vbCr & "ご迷惑をおかけして申し訳ございません。エラー「setErr1」", MsgBoxStyle.Question, "エラーが発生しました")
+        ' File number 1 is freed, so that the next save or draw can open it again.
+        FileClose(1)
     End Sub
 End Class

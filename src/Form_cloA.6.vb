@@ -287,7 +287,8 @@ Partial Friend Class Form_cloA
 
         Exit Sub
 err20:
-        ' Close is skipped on this path.
+        ' The file is closed here too, once it was opened.
+        If objFile1 IsNot Nothing Then objFile1.Close()
         Beep()
         setErr2 = MsgBox("予期せぬエラーが発生しました、データ読込みを中断します。" _
         & vbCr & "ご迷惑をおかけして申し訳ございません。エラー「setErr2」", MsgBoxStyle.Question, "エラーが発生しました")
