@@ -195,9 +195,9 @@ Err_Renamed:
 			Exit Sub
 		End If
 		' In pitch mode pli becomes the segment count. For example, a length of 100 at pitch 3
-		' gives Int(33.33) = 33.
-		If Opt_pit.Checked = True And pli > 0 Then pli = Int(Val(Text_cloL.Text) / Val(Text_pit.Text))
-		If Opt_dvi.Checked = True And buni >= 2 Then buni = Val(Text_dvi.Text)
+		' gives Int(33.33) = 33. The mode not chosen counts 0, so its box's value limits nothing.
+		If Opt_pit.Checked = True And pli > 0 Then pli = Int(Val(Text_cloL.Text) / Val(Text_pit.Text)) Else pli = 0
+		If Opt_dvi.Checked = True And buni >= 2 Then buni = Val(Text_dvi.Text) Else buni = 0
 
 		'=======行数を数える============================================
 		Dim DataGridView_H As DataGridView = DataGridView1
