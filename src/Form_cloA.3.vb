@@ -209,7 +209,9 @@ Partial Class Form_cloA
         Dim dpirate As Single
         ' Grid sizes are written for 120 DPI and scaled by the screen DPI. At 96 DPI dpirate is
         ' 0.8, so a 30-pixel row header becomes 24 pixels. At 144 DPI it is 1.2, giving 36 pixels.
-        dpirate = Panel2.CreateGraphics.DpiX / 120
+        Using graphics As System.Drawing.Graphics = Panel2.CreateGraphics
+            dpirate = graphics.DpiX / 120
+        End Using
 
         DataGridView1.ContextMenuStrip = ContextMenuStrip2
         DataGridView2.ContextMenuStrip = ContextMenuStrip3
