@@ -21,7 +21,7 @@ Partial Friend Class Form_cloA
 			Exit Sub
 		End If
 
-		On Error GoTo Err_Renamed
+		On Error GoTo Err_Handler
 		AppActivate(Acad.proId)
 		GetCommand()
 		Text_Acad_1.Text = GetAuto.CommandText
@@ -55,7 +55,7 @@ Partial Friend Class Form_cloA
 Point_X1: 
 		Dim A() As String
 		' Expects "lastpoint" to echo the point as "<x,y,z>". Fewer than three comma parts, or no
-		' "<", raises an index error that lands in Err_Renamed.
+		' "<", raises an index error that lands in Err_Handler.
 		A = Split(Text_Acad_1.Text, "<")
 		A = Split(A(1), ">")
 		Dim G As String
@@ -152,7 +152,7 @@ Point_X2:
 		End If
 		Exit Sub
 
-Err_Renamed: 
+Err_Handler: 
 		Beep()
 		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
 	End Sub
@@ -162,7 +162,7 @@ Err_Renamed:
 	''' </summary>
 	Private Sub Chek_Text()
 		Dim i As Integer
-		On Error GoTo Err_Renamed
+		On Error GoTo Err_Handler
 		Chek_1 = 0
 		Call chk_R1()
 		If Msg1 <> 0 Then
@@ -285,7 +285,7 @@ Err_Renamed:
 			Exit Sub
 		End If
 		If Chk_dWL.CheckState = System.Windows.Forms.CheckState.Checked Then
-			' CDbl raises on blank or non-numeric text, which jumps to Err_Renamed. At least one
+			' CDbl raises on blank or non-numeric text, which jumps to Err_Handler. At least one
 			' of the two left widening values must be positive.
 			If CDbl(Text_dWL1.Text) <= 0 And CDbl(Text_dWL2.Text) <= 0 Then
 				Beep()
@@ -325,7 +325,7 @@ Err_Renamed:
 
 
 		Exit Sub
-Err_Renamed: 
+Err_Handler: 
 		Beep()
 		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
 		Chek_1 = 1
