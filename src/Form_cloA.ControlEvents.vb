@@ -265,7 +265,7 @@ Partial Class Form_cloA
         End If
     End Sub
 
-    Private Sub Chk_Wr_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_WR.CheckStateChanged
+    Private Sub Chk_WR_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_WR.CheckStateChanged
         If Chk_WR.CheckState = 1 Then
             Text_WR.Enabled = True
             ' Lbl_WR1 is also switched by Chk_dWR, so the last of the two boxes to change decides
@@ -622,7 +622,7 @@ Partial Class Form_cloA
         Process.Start(Application.StartupPath & "\クロソイド曲線作図.chm")
     End Sub
 
-    Private Sub Label11_Click(sender As Object, e As EventArgs) Handles Lbl_WL1.Click
+    Private Sub Lbl_WL1_Click(sender As Object, e As EventArgs) Handles Lbl_WL1.Click
 
     End Sub
 

@@ -464,13 +464,12 @@ err20:
 
     Public Sub GridInsrt(ByVal Grid As DataGridView)
         With Grid
-            Dim colIndex As Integer
-            ' Holds the current cell's row index, not a column index.
-            colIndex = .CurrentCell.RowIndex
+            Dim rowIndex As Integer
+            rowIndex = .CurrentCell.RowIndex
             Dim selRows As Integer
             selRows = .SelectedRows.Count
             Dim i As Integer
-            If colIndex < 0 Then
+            If rowIndex < 0 Then
                 Beep()
                 MsgBox("行が正しく選択されていません")
                 Exit Sub
@@ -484,7 +483,7 @@ err20:
             ' pass inserts a blank row at i (Mono's InsertCopy would put the copied row object into
             ' the first cell). For example, with the current row 5 and 3 rows selected, new rows go
             ' in at 3, 4 and 5, and the old rows 3 to 5 move down to 6 to 8.
-            For i = colIndex - selRows + 1 To colIndex
+            For i = rowIndex - selRows + 1 To rowIndex
                 .Rows.Insert(i, 1)
             Next
         End With
@@ -492,11 +491,11 @@ err20:
 
     Public Sub GridGyoDel(ByVal Grid As DataGridView)
         With Grid
-            Dim colIndex As Integer
-            colIndex = .CurrentCell.RowIndex
+            Dim rowIndex As Integer
+            rowIndex = .CurrentCell.RowIndex
             Dim selRows As Integer
             selRows = .SelectedRows.Count
-            If colIndex < 0 Then
+            If rowIndex < 0 Then
                 Beep()
                 MsgBox("行が正しく選択されていません")
                 Exit Sub

@@ -757,12 +757,11 @@ Module clo_main
         End If
 
         Dim WdR1, WdR2 As Single
-        Dim W21 As Single
         If Form_cloA.Chk_dWR.CheckState = CheckState.Checked Then
             WdR1 = Val(Form_cloA.Text_dWR1.Text)
-            W21 = Val(Form_cloA.Text_dWR2.Text)
+            WdR2 = Val(Form_cloA.Text_dWR2.Text)
         Else
-            WdR1 = 0 : W21 = 0
+            WdR1 = 0 : WdR2 = 0
         End If
 
         If Form_cloA.Opt_mmdrw.Checked = True Then
@@ -806,15 +805,15 @@ Module clo_main
                     αp = 3 * π / 2 - Wp
 
                 End If
-                Dim pWL As Single
+                Dim pWR As Single
                 If Form_cloA.Opt_Suritu.Checked = True Then
-                    pWL = CALC.DeltaW(WdR1, W21, L, pitL)
+                    pWR = CALC.DeltaW(WdR1, WdR2, L, pitL)
                 Else
-                    pWL = CALC.DeltaWn(WdR1, W21, L, pitL)
+                    pWR = CALC.DeltaWn(WdR1, WdR2, L, pitL)
                 End If
 
                 Dim dWR11 As Single
-                dWR11 = CType(W + pWL, Single)
+                dWR11 = CType(W + pWR, Single)
                 X12 = Math.Round(Math.Cos(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLx
                 Y12 = Math.Round(Math.Sin(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLy
 
@@ -839,8 +838,8 @@ Module clo_main
         End If
 
         Dim X13, Y13 As Double
-        X13 = Math.Round(Math.Cos(αp) * (W + W21) * uni, 10, MidpointRounding.AwayFromZero) + Xn2
-        Y13 = Math.Round(Math.Sin(αp) * (W + W21) * uni, 10, MidpointRounding.AwayFromZero) + Yn2
+        X13 = Math.Round(Math.Cos(αp) * (W + WdR2) * uni, 10, MidpointRounding.AwayFromZero) + Xn2
+        Y13 = Math.Round(Math.Sin(αp) * (W + WdR2) * uni, 10, MidpointRounding.AwayFromZero) + Yn2
 
         PrintLine(1, X13 & "," & Y13 & vbCr)
 
@@ -861,12 +860,11 @@ Module clo_main
         End If
 
         Dim WdR1, WdR2 As Single
-        Dim W21 As Single
         If Form_cloA.Chk_dWR.CheckState = CheckState.Checked Then
             WdR1 = Val(Form_cloA.Text_dWR1.Text)
-            W21 = Val(Form_cloA.Text_dWR2.Text)
+            WdR2 = Val(Form_cloA.Text_dWR2.Text)
         Else
-            WdR1 = 0 : W21 = 0
+            WdR1 = 0 : WdR2 = 0
         End If
         If Form_cloA.Opt_mmdrw.Checked = True Then
             uni = 1000
@@ -910,9 +908,9 @@ Module clo_main
                 End If
                 Dim pWR As Single
                 If Form_cloA.Opt_Suritu.Checked = True Then
-                    pWR = CALC.DeltaW(WdR1, W21, L, pitL)
+                    pWR = CALC.DeltaW(WdR1, WdR2, L, pitL)
                 Else
-                    pWR = CALC.DeltaWn(WdR1, W21, L, pitL)
+                    pWR = CALC.DeltaWn(WdR1, WdR2, L, pitL)
                 End If
 
                 Dim dWR11 As Single
@@ -941,8 +939,8 @@ Module clo_main
         End If
 
         Dim X13, Y13 As Double
-        X13 = Math.Round(Math.Cos(αp) * (W + W21) * uni, 10, MidpointRounding.AwayFromZero) + Xn2
-        Y13 = Math.Round(Math.Sin(αp) * (W + W21) * uni, 10, MidpointRounding.AwayFromZero) + Yn2
+        X13 = Math.Round(Math.Cos(αp) * (W + WdR2) * uni, 10, MidpointRounding.AwayFromZero) + Xn2
+        Y13 = Math.Round(Math.Sin(αp) * (W + WdR2) * uni, 10, MidpointRounding.AwayFromZero) + Yn2
 
         PrintLine(1, X13 & "," & Y13 & vbCr)
 
