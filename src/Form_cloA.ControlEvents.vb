@@ -253,8 +253,8 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_WL_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_WL.CheckStateChanged
-        ' CheckState 1 is Checked. The indeterminate state falls into the disable branch.
-        If Chk_WL.CheckState = 1 Then
+        ' The indeterminate state falls into the disable branch.
+        If Chk_WL.CheckState = CheckState.Checked Then
             Text_WL.Enabled = True
             ' Lbl_WL2 is also switched by Chk_dWL, so whichever of the two boxes changed last
             ' decides its state.
@@ -266,7 +266,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_WR_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_WR.CheckStateChanged
-        If Chk_WR.CheckState = 1 Then
+        If Chk_WR.CheckState = CheckState.Checked Then
             Text_WR.Enabled = True
             ' Lbl_WR1 is also switched by Chk_dWR, so the last of the two boxes to change decides
             ' its state.
@@ -278,7 +278,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_dWL_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_dWL.CheckStateChanged
-        If Chk_dWL.CheckState = 1 Then
+        If Chk_dWL.CheckState = CheckState.Checked Then
             Text_dWL1.Enabled = True
             Text_dWL2.Enabled = True
             ' Lbl_WL1 is shared with Chk_BL, and Lbl_WR2 with Chk_dWR. The box that changed last
@@ -304,7 +304,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_dWR_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_dWR.CheckStateChanged
-        If Chk_dWR.CheckState = 1 Then
+        If Chk_dWR.CheckState = CheckState.Checked Then
             Text_dWR1.Enabled = True
             Text_dWR2.Enabled = True
             Lbl_WR1.Enabled = True
@@ -530,7 +530,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_BL_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_BL.CheckStateChanged
-        If Chk_BL.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Then
             Text_BL.Enabled = True
             ' Lbl_WL1 is also switched by Chk_dWL, so the last of the two boxes to change decides
             ' its state.
@@ -544,7 +544,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_NO_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_NO.CheckStateChanged
-        If Chk_NO.CheckState = 1 Then
+        If Chk_NO.CheckState = CheckState.Checked Then
             Text_NO.Enabled = True
             Label18.Enabled = True
         Else
@@ -554,7 +554,7 @@ Partial Class Form_cloA
     End Sub
 
     Private Sub Chk_NOtxt_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles Chk_NOtxt.CheckStateChanged
-        If Chk_NOtxt.CheckState = 1 Then
+        If Chk_NOtxt.CheckState = CheckState.Checked Then
             Text_NOtxt.Enabled = True
             Label19.Enabled = True
             Chk_NOtxt2.Enabled = True

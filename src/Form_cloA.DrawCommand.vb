@@ -122,11 +122,11 @@ Point_X2:
 			AppActivate(Acad.proId)
 			' Opens an undo group so one undo removes the whole drawing. The group is closed by
 			' "undo e" after the UCS is restored.
-			Text_Acad_1.Text = "undo" & Chr(13) & "be"
+			Text_Acad_1.Text = "undo" & vbCr & "be"
 			send_Com(Text_Acad_1.Text)
-			' Chr(13) stands for Enter. The first UCS takes origin Po and X axis through P1. The
+			' vbCr stands for Enter. The first UCS takes origin Po and X axis through P1. The
 			' second rotates about Z by kakuα, which kaku() sets before this line.
-			Text_Acad_1.Text = "_ucs" & Chr(13) + "_3" & Chr(13) & Po & Chr(13) & P1 & Chr(13) & Chr(13) & "_ucs" & Chr(13) & "_Z" & Chr(13) & kakuα
+			Text_Acad_1.Text = "_ucs" & vbCr + "_3" & vbCr & Po & vbCr & P1 & vbCr & vbCr & "_ucs" & vbCr & "_Z" & vbCr & kakuα
 			send_Com(Text_Acad_1.Text)
 		Else
 			Beep()
@@ -141,9 +141,9 @@ Point_X2:
 			AppActivate(Acad.proId)
 			' Two UCS changes were made above, so "_P" is sent twice to get back to the user's
 			' original UCS.
-			Text_Acad_1.Text = "_ucs" & Chr(13) + "_P" & Chr(13) & Chr(13) + "_P"
+			Text_Acad_1.Text = "_ucs" & vbCr + "_P" & vbCr & vbCr + "_P"
 			send_Com(Text_Acad_1.Text)
-			Text_Acad_1.Text = "undo" & Chr(13) & "e"
+			Text_Acad_1.Text = "undo" & vbCr & "e"
 			send_Com(Text_Acad_1.Text)
 		Else
 			Beep()
@@ -154,7 +154,7 @@ Point_X2:
 
 Err_Handler: 
 		Beep()
-		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
+		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & vbCr & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
 	End Sub
 	''' <summary>
 	''' Sets Chek_1 to 1 and exits on the first failing check. Chek_1 stays 0 only when every check
@@ -248,17 +248,17 @@ Err_Handler:
 
 		' With normals or station numbers enabled, at most 200 added distances are allowed.
 		If (Chk_BL.CheckState = System.Windows.Forms.CheckState.Checked Or Chk_NO.CheckState = System.Windows.Forms.CheckState.Checked) Then
-			If Count_H > 200 Then
+			If Count_H > M2 Then
 				Beep()
-				MsgBox("追加距離が制限値(" & 200 & "個)を超えています。終了します。")
+				MsgBox("追加距離が制限値(" & M2 & "個)を超えています。終了します。")
 				Chek_1 = 1
 				Exit Sub
 			End If
 		End If
 		If Chk_NOtxt.CheckState = System.Windows.Forms.CheckState.Checked Then
-			If Count_H > 200 Then
+			If Count_H > M2 Then
 				Beep()
-				MsgBox("追加距離が制限値(" & 200 & "個)を超えています。終了します。")
+				MsgBox("追加距離が制限値(" & M2 & "個)を超えています。終了します。")
 				Chek_1 = 1
 				Exit Sub
 			End If
@@ -327,7 +327,7 @@ Err_Handler:
 		Exit Sub
 Err_Handler: 
 		Beep()
-		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
+		MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & vbCr & "ご迷惑をおかけして申し訳ございません", MsgBoxStyle.Question, "エラーが発生しました")
 		Chek_1 = 1
 	End Sub
 End Class

@@ -42,7 +42,7 @@ Module acad_Tool
     End Sub
 
     ''' <summary>
-    ''' Types the text at the command line and presses Enter; a Chr(13) inside it is an Enter too.
+    ''' Types the text at the command line and presses Enter; a vbCr inside it is an Enter too.
     ''' </summary>
     Sub send_Com(ByVal text As String)
         Ask("keys", text & vbCr, 1)

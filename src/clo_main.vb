@@ -12,12 +12,12 @@ Module clo_main
     ''' Parallel arrays: Sokuten(j) names the station at distance TKyori(j). The first MaxKyori
     ''' entries are valid. An upper bound of 200 means 201 entries.
     ''' </summary>
-    Public TKyori(200) As Double
-    Public Sokuten(200) As String
+    Public TKyori(M2) As Double
+    Public Sokuten(M2) As String
     ''' <summary>
     ''' Distances along the curve at which vertices are written; the first MaxPit entries are valid.
     ''' </summary>
-    Public Pit_List(11000) As Double
+    Public Pit_List(M) As Double
     Dim Yn1, Yo1, Yn, L1, R2, A1, R1, Lo1, Xn, Xo1, Xn1, Xn2, Yn2 As Double
     Dim π, τrg, τrgn As Double
     ''' <summary>
@@ -41,12 +41,12 @@ Module clo_main
 
     Public msg5 As Integer
     Public msg6 As Integer
-    Public WL1(3) As Double
-    Public WR1(3) As Double
+    Public WL1(W) As Double
+    Public WR1(W) As Double
 
     ''' <summary>
-    ''' M and M2 equal the upper bounds of Pit_List and of TKyori and Sokuten; W equals that of WL1
-    ''' and WR1. The drawing subs declare a local W that shadows this one.
+    ''' M and M2 are the upper bounds of Pit_List and of TKyori and Sokuten; W is that of WL1 and
+    ''' WR1. The drawing subs declare a local W that shadows this one.
     ''' </summary>
     Public Const M As Integer = 11000
     Public Const M2 As Integer = 200
@@ -147,8 +147,8 @@ Module clo_main
         ' fit.
         TKyori = Nothing
         Sokuten = Nothing
-        ReDim TKyori(200)   '追加距離を入れていく
-        ReDim Sokuten(200)
+        ReDim TKyori(M2)   '追加距離を入れていく
+        ReDim Sokuten(M2)
         With Form_cloA.DataGridView1
             For i As Integer = 0 To .RowCount - 1
                 If .Item(0, i).Value <> "" Then
@@ -369,7 +369,7 @@ Module clo_main
 
         Pit_List = Nothing
         ' A fresh zeroed array on each call, so points from an earlier run never linger.
-        ReDim Pit_List(11000)
+        ReDim Pit_List(M)
 
         Dim Count As Integer
         Dim linepit As Double
