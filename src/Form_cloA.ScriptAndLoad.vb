@@ -528,7 +528,7 @@ Partial Class Form_cloA
             rect.Inflate(-2, -2)
 
             '行番号を描画する
-            TextRenderer.DrawText(CType(e.Graphics, IDeviceContext),
+            TextRenderer.DrawText(e.Graphics,
                                   (e.RowIndex + 1).ToString(),
                                   e.CellStyle.Font,
                                   rect,
@@ -604,7 +604,7 @@ Partial Class Form_cloA
             rect.Inflate(-2, -2)
 
             '行番号を描画する
-            TextRenderer.DrawText(CType(e.Graphics, IDeviceContext),
+            TextRenderer.DrawText(e.Graphics,
                                   (e.RowIndex + 1).ToString(),
                                   e.CellStyle.Font,
                                   rect,

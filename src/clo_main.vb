@@ -607,7 +607,7 @@ Module clo_main
                 End If
                 Dim dWL11 As Single
                 ' Total offset at this station, held as Single, so about 7 significant digits.
-                dWL11 = CType(W + pWL, Single)
+                dWL11 = W + pWL
                 X12 = Math.Round(Math.Cos(αp) * dWL11 * uni, 10, MidpointRounding.AwayFromZero) + pitLx
                 Y12 = Math.Round(Math.Sin(αp) * dWL11 * uni, 10, MidpointRounding.AwayFromZero) + pitLy
 
@@ -710,7 +710,7 @@ Module clo_main
                     pWL = CALC.DeltaWn(W1, W2, L, pitL)
                 End If
                 Dim dWL11 As Single
-                dWL11 = CType(W + pWL, Single)
+                dWL11 = W + pWL
                 X12 = Math.Round(Math.Cos(αp) * dWL11 * uni, 10, MidpointRounding.AwayFromZero) + pitLx
                 Y12 = Math.Round(Math.Sin(αp) * dWL11 * uni, 10, MidpointRounding.AwayFromZero) + pitLy
 
@@ -813,7 +813,7 @@ Module clo_main
                 End If
 
                 Dim dWR11 As Single
-                dWR11 = CType(W + pWR, Single)
+                dWR11 = W + pWR
                 X12 = Math.Round(Math.Cos(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLx
                 Y12 = Math.Round(Math.Sin(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLy
 
@@ -914,7 +914,7 @@ Module clo_main
                 End If
 
                 Dim dWR11 As Single
-                dWR11 = CType(W + pWR, Single)
+                dWR11 = W + pWR
                 X12 = Math.Round(Math.Cos(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLx
                 Y12 = Math.Round(Math.Sin(αp) * dWR11 * uni, 10, MidpointRounding.AwayFromZero) + pitLy
 
@@ -1152,23 +1152,23 @@ Module clo_main
         ' This local R shadows the module-level R.
         Dim R, RNO, SCL As Single
         If Form_cloA.Chk_NO.CheckState = CheckState.Checked Then
-            RNO = CType(Val(Form_cloA.Text_NO.Text), Single)
+            RNO = Val(Form_cloA.Text_NO.Text)
         Else
         End If
 
         ' A blank or non-positive scale falls back to 1.
         If Val(Form_cloA.Comb_scl.Text) > 0 Then
-            SCL = CType(Val(Form_cloA.Comb_scl.Text), Single)
-        Else : SCL = CType("1", Single)
+            SCL = Val(Form_cloA.Comb_scl.Text)
+        Else : SCL = 1
         End If
         If Form_cloA.Opt_mmdrw.Checked = True Then
             uni = 1000
             ' The circle radius is half of RNO times the scale. Example: Text_NO = 10, scale 500
             ' gives R = 2500 in millimetres, or 2.5 in metres. With Chk_NO unchecked, RNO stays 0.
-            R = CType(Val(RNO * SCL / 2), Single)
+            R = RNO * SCL / 2
         ElseIf Form_cloA.Opt_mdrw.Checked = True Then
             uni = 1
-            R = CType(Val(RNO * SCL / 1000 / 2), Single)
+            R = RNO * SCL / 1000 / 2
         End If
 
         If Form_cloA.Chk_BL.CheckState = CheckState.Checked Or Form_cloA.Chk_NO.CheckState = CheckState.Checked Then
@@ -1227,33 +1227,33 @@ Module clo_main
         Dim R8, R10, R11, R12, SCL As Single
         ' Blank or non-positive entries fall back to 1 before scaling.
         If Val(Form_cloA.Text_NO.Text) > 0 Then
-            R10 = CType(Val(Form_cloA.Text_NO.Text), Single)
+            R10 = Val(Form_cloA.Text_NO.Text)
         Else
-            R10 = CType("1", Single)
+            R10 = 1
         End If
         If Val(Form_cloA.Text_NOtxt.Text) > 0 Then
-            R12 = CType(Val(Form_cloA.Text_NOtxt.Text), Single)
+            R12 = Val(Form_cloA.Text_NOtxt.Text)
         Else
-            R12 = CType("1", Single)
+            R12 = 1
         End If
         If Val(Form_cloA.Comb_scl.Text) > 0 Then
-            SCL = CType(Val(Form_cloA.Comb_scl.Text), Single)
+            SCL = Val(Form_cloA.Comb_scl.Text)
         Else
-            SCL = CType("1", Single)
+            SCL = 1
         End If
         ' R11 is the distance from the centre line to the label point and R12 the text height.
         ' Both are already in drawing units, so they are not multiplied by uni again. Example:
         ' Text_NO = 5, scale 500 gives R11 = 2500 in millimetres or 2.5 in metres.
         If Form_cloA.Opt_mmdrw.Checked = True Then
             uni = 1000
-            R11 = CType(Val(R10 * SCL), Single)
-            R8 = CType(Val(R10 * SCL), Single)
-            R12 = CType(Val(R12 * SCL), Single)
+            R11 = R10 * SCL
+            R8 = R10 * SCL
+            R12 = R12 * SCL
         ElseIf Form_cloA.Opt_mdrw.Checked = True Then
             uni = 1
-            R11 = CType(Val(R10 * SCL / 1000), Single)
-            R8 = CType(Val(R10 * SCL / 1000), Single)
-            R12 = CType(Val(R12 * SCL / 1000), Single)
+            R11 = R10 * SCL / 1000
+            R8 = R10 * SCL / 1000
+            R12 = R12 * SCL / 1000
         End If
 
         ' chk_plsL keeps only distances of 0 or more, so TKyori(0) <= 0 means the first row is 0.
@@ -1372,31 +1372,31 @@ Module clo_main
         Dim α, kakud, Xc, Yc As Double
         Dim R8, R10, R11, R12, SCL As Single
         If Val(Form_cloA.Text_NO.Text) > 0 Then
-            R10 = CType(Val(Form_cloA.Text_NO.Text), Single)
+            R10 = Val(Form_cloA.Text_NO.Text)
         Else
-            R10 = CType("1", Single)
+            R10 = 1
         End If
         If Val(Form_cloA.Text_NOtxt.Text) > 0 Then
-            R12 = CType(Val(Form_cloA.Text_NOtxt.Text), Single)
+            R12 = Val(Form_cloA.Text_NOtxt.Text)
         Else
-            R12 = CType("1", Single)
+            R12 = 1
         End If
         If Val(Form_cloA.Comb_scl.Text) > 0 Then
-            SCL = CType(Val(Form_cloA.Comb_scl.Text), Single)
+            SCL = Val(Form_cloA.Comb_scl.Text)
         Else
-            SCL = CType("1", Single)
+            SCL = 1
         End If
 
         If Form_cloA.Opt_mmdrw.Checked = True Then
             uni = 1000
-            R8 = CType(Val(R10 * SCL), Single)
-            R11 = CType(Val(R10 * SCL), Single)
-            R12 = CType(Val(R12 * SCL), Single)
+            R8 = R10 * SCL
+            R11 = R10 * SCL
+            R12 = R12 * SCL
         ElseIf Form_cloA.Opt_mdrw.Checked = True Then
             uni = 1
-            R8 = CType(Val(R10 * SCL / 1000), Single)
-            R11 = CType(Val(R10 * SCL / 1000), Single)
-            R12 = CType(Val(R12 * SCL / 1000), Single)
+            R8 = R10 * SCL / 1000
+            R11 = R10 * SCL / 1000
+            R12 = R12 * SCL / 1000
         End If
 
         If MaxKyori >= 0 And TKyori(0) <= 0 Then
