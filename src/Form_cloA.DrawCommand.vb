@@ -200,10 +200,9 @@ Err_Handler:
 		If Opt_dvi.Checked = True And buni >= 2 Then buni = Val(Text_dvi.Text) Else buni = 0
 
 		'=======行数を数える============================================
-		Dim DataGridView_H As DataGridView = DataGridView1
 		' Each row with a non-blank first cell counts as one added distance.
-		For i = 0 To DataGridView_H.RowCount - 1
-			If DataGridView_H(0, i).Value <> "" Then
+		For i = 0 To DataGridView1.RowCount - 1
+			If DataGridView1(0, i).Value <> "" Then
 				Count_H += 1
 			End If
 		Next

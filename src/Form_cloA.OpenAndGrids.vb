@@ -37,28 +37,23 @@ Partial Friend Class Form_cloA
             '''''''''''''''''''''''''
             'text parameter
             If VB.Left(con_char, 4) = "A01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_cloA.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "A02;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_cloR1.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "A03;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_cloR2.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "A04;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_cloL.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "B01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 ' A value other than the two listed leaves both option buttons as they were. The
                 ' same holds for every Select Case below. Check boxes keep their state unless the
                 ' value is exactly "1" or "0".
@@ -70,8 +65,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "C01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "pit"
                         Me.Opt_pit.Checked = True
@@ -80,18 +74,15 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "C02;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_pit.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "C03;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_dvi.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "D05;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_dWL.CheckState = System.Windows.Forms.CheckState.Checked
@@ -100,18 +91,15 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "D06;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_dWL1.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "D07;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_dWL2.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "D08;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_dWR.CheckState = System.Windows.Forms.CheckState.Checked
@@ -120,18 +108,15 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "D09;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_dWR1.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "D10;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_dWR2.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "D11;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "Suritu"
                         Me.Opt_Suritu.Checked = True
@@ -142,8 +127,7 @@ Partial Friend Class Form_cloA
 
 
             If VB.Left(con_char, 4) = "E01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_BL.CheckState = System.Windows.Forms.CheckState.Checked
@@ -152,8 +136,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "E02;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_NO.CheckState = System.Windows.Forms.CheckState.Checked
@@ -162,8 +145,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "E03;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_NOtxt.CheckState = System.Windows.Forms.CheckState.Checked
@@ -172,23 +154,19 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "E04;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_BL.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "E05;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_NO.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "E06;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Text_NOtxt.Text = t_sprit
             End If
             If VB.Left(con_char, 4) = "E07;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_NO2.CheckState = System.Windows.Forms.CheckState.Checked
@@ -197,8 +175,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "E08;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "1"
                         Me.Chk_NOtxt2.CheckState = System.Windows.Forms.CheckState.Checked
@@ -209,13 +186,10 @@ Partial Friend Class Form_cloA
 
             '開始点座標
             If VB.Left(con_char, 4) = "F01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
-                ' Split replaces this array with one sized by the text. A line with fewer than
-                ' four comma-separated values raises an error and ends the load through err20.
-                ' Values past the fourth are ignored.
-                Dim sprit2(3) As String
-                sprit2 = Split(t_sprit, ",")
+                t_sprit = Split(con_char, ";")(1)
+                ' A line with fewer than four comma-separated values raises an error and ends the
+                ' load through err20. Values past the fourth are ignored.
+                Dim sprit2() As String = Split(t_sprit, ",")
                 ' The check-box columns get Booleans: Mono paints a check box ticked only for a
                 ' Boolean, not for the text "True".
                 DataGridView2.Rows.Add(CBool(sprit2(0)), sprit2(1), CBool(sprit2(2)), sprit2(3))
@@ -224,18 +198,15 @@ Partial Friend Class Form_cloA
             End If
             '座標追加
             If VB.Left(con_char, 4) = "H01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 ' H01 needs at least two values. Only the first two go into the grid.
-                Dim sprit2(3) As String
-                sprit2 = Split(t_sprit, ",")
+                Dim sprit2() As String = Split(t_sprit, ",")
                 DataGridView1.Rows.Add(sprit2(0), sprit2(1))
                 row2 = row2 + 1
             End If
 
             If VB.Left(con_char, 4) = "G01;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "mm"
                         Me.Opt_mmdrw.Checked = True
@@ -244,8 +215,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "G02;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "poly"
                         Me.Opt_poly.Checked = True
@@ -254,8 +224,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "G03;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Select Case t_sprit
                     Case "CLTr"
                         Me.Opt_CLTr.Checked = True
@@ -264,8 +233,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             If VB.Left(con_char, 4) = "G04;" Then
-                t_sprit = con_char
-                t_sprit = Split(t_sprit, ";")(1)
+                t_sprit = Split(con_char, ";")(1)
                 Me.Comb_scl.Text = t_sprit
             End If
 
