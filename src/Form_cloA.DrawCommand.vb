@@ -1,7 +1,5 @@
 Partial Friend Class Form_cloA
 	Inherits System.Windows.Forms.Form
-#Region "Windows フォーム デザイナーで生成されたコード "
-#End Region 
 	''' <summary>
 	''' Validates the settings, reads two picked points from AutoCAD, then draws the curve in a UCS
 	''' whose origin is the first point and whose X axis runs through the second. All drawing
