@@ -27,7 +27,7 @@ Public Class DrawTests
         Form.Cmd_catTxt.PerformClick()
         user.Join()
 
-        Dim script() As String = Script_()
+        Dim script() As String = WrittenScript()
         Assert.Equal({"osnapcoord" & vbCr & "1", "_pline", "0,0"}, script.Take(3))
         Dim centre As List(Of Double()) = Polylines(script)(0)
         Assert.Equal(97528.77, centre.Last()(0), 0.01)
@@ -172,10 +172,10 @@ Public Class DrawTests
                 Run(Form, "Col_Draw")
             End Sub)
         Assert.Empty(titles)
-        Return Script_()
+        Return WrittenScript()
     End Function
 
-    Private Function Script_() As String()
+    Private Function WrittenScript() As String()
         Return Split(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CloDrw.scr")), vbCrLf)
     End Function
 
